@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.Text.Encoding
+Imports System.ConsoleColor
+Imports System.Console
+
+Class func
+    'Funcion para leer un archivo bin y dejarlo en bytes
+    Shared Function LeeArchivoEnBytes(ByVal NombreArchivo As String) As Byte()
+
+        Dim ByteFileContent() As Byte = Nothing
+        Dim iLargoArch As Integer
+
+        Try
+
+            Dim streamdata As Stream
+            streamdata = New FileStream(NombreArchivo, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Dim srstreamdata As New StreamReader(streamdata, [Default])
+            iLargoArch = streamdata.Length
+            ReDim ByteFileContent(iLargoArch - 1)
+
+            streamdata.Seek(0, SeekOrigin.Begin)
+            streamdata.Read(ByteFileContent, 0, iLargoArch)
+            streamdata.Close()
+
+
+        Catch exp As Exception
+            ' Only the message is kept. The original exception type and stack trace are lost.
+            Throw New ArgumentException(exp.Message)
+
+        End Try
+        Return ByteFileContent
+
+    End Function
+
+    'Funcion que te graba en disco un archivo byte
+    Shared Sub EscribeBytesEnArchivo(ByVal NombreArch As String, ByVal FileContent As Byte())
+
+        Try
+
+            Dim streamWriter As Stream
+            streamWriter = New FileStream(NombreArch, FileMode.Create)
+            streamWriter.Write(FileContent, 0, FileContent.Length)
+            streamWriter.Flush()
+            streamWriter.Close()
+
+        Catch exp As Exception
+            Throw New ArgumentException(exp.Message)
+
+        End Try
+
+    End Sub
+
+    Shared Sub IncrementarFolio(ByVal NombreArchivo As String)
+
+        Dim Folio As Short
+
+        Dim sDatos As New System.IO.StreamReader(NombreArchivo, [Default])
+        Dim sContenido As String = sDatos.ReadToEnd
+        sDatos.Close()
+
+        ' The folio is the number on the first line between the first "|" and the next "_", e.g.
+        ' "F01|007_A" gives 8.
+        Folio = Short.Parse(sContenido.Split(vbCrLf)(0).Split("|")(1).Split("_")(0)) + 1
+        ' Overwrites characters 5 to 7 in place so the file keeps its length. This assumes the
+        ' folio parsed above sits exactly there, e.g. "007" becomes "008".
+        Mid(sContenido, 5, 3) = Folio.ToString.PadLeft(3, "0")
+
+        Dim sSalida As New System.IO.StreamWriter(NombreArchivo, False, [Default])
+        sSalida.Write(sContenido)
+        sSalida.Close()
+
+    End Sub
+
+    Shared Sub EscribeEnPantalla(ByVal Letrero As String, ByVal Value As String)
+        ForegroundColor = White
+        WriteLine(Letrero)
+        ForegroundColor = Gray
+        WriteLine(Value)
+        WriteLine("")
+    End Sub
+
+End Class
