@@ -246,6 +246,30 @@ Namespace ws
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
+    Public Class TorralioGenYaSelladoConArchivoTestRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public usuario As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public rfc As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=2)>  _
+        Public password As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=3)>  _
+        Public xml() As Byte
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
      System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class TorralioGenYaSelladoConArchivoTestResponse
         
@@ -270,6 +294,21 @@ Namespace ws
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
+    Public Class TorralioGenYaSelladoConArchivoTestResponseBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public TorralioGenYaSelladoConArchivoTestResult As ws.ReturnTorralioWS
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
      System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
     Public Class TorralioGenYaSelladoConArchivoRequest
         
@@ -283,6 +322,30 @@ Namespace ws
         Public Sub New(ByVal Body As ws.TorralioGenYaSelladoConArchivoRequestBody)
             MyBase.New
             Me.Body = Body
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
+    Public Class TorralioGenYaSelladoConArchivoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public usuario As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public rfc As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=2)>  _
+        Public password As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=3)>  _
+        Public xml() As Byte
+        
+        Public Sub New()
+            MyBase.New
         End Sub
     End Class
 
@@ -355,6 +418,45 @@ Namespace ws
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
      System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
+    Public Class TorralioGenYaSelladoTestRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public usuario As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public rfc As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=2)>  _
+        Public password As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=3)>  _
+        Public xml As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class TorralioGenYaSelladoTestResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/", Name:="TorralioGenYaSelladoTestResponse", Order:=0)>  _
+        Public Body As ws.TorralioGenYaSelladoTestResponseBody
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
     Public Class TorralioGenYaSelladoTestResponseBody
         
         <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
@@ -387,6 +489,45 @@ Namespace ws
         Public Sub New(ByVal Body As ws.TorralioGenYaSelladoRequestBody)
             MyBase.New
             Me.Body = Body
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.Runtime.Serialization.DataContractAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/")>  _
+    Public Class TorralioGenYaSelladoRequestBody
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=0)>  _
+        Public usuario As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=1)>  _
+        Public rfc As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=2)>  _
+        Public password As String
+        
+        <System.Runtime.Serialization.DataMemberAttribute(EmitDefaultValue:=false, Order:=3)>  _
+        Public xml As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(IsWrapped:=false)>  _
+    Public Class TorralioGenYaSelladoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://cfdi.einvoicews.torralio.com/", Name:="TorralioGenYaSelladoResponse", Order:=0)>  _
+        Public Body As ws.TorralioGenYaSelladoResponseBody
+        
+        Public Sub New()
+            MyBase.New
         End Sub
     End Class
 
