@@ -41,7 +41,7 @@ Module modTest
                     TorralioGenYaSelladoConArchivoTest()
                 Case ConsoleKey.B
                     TorralioGenYaSelladoTest()
-                Case ConsoleKey.S
+                Case ConsoleKey.X
                     Exit Do
             End Select
         Loop
