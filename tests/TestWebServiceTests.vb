@@ -78,7 +78,8 @@ Public Class TestWebServiceTests
         Dim leer As ArgumentException = Assert.Throws(Of ArgumentException)(Function() func.LeeArchivoEnBytes(falta))
         Assert.Contains("falta.xml", leer.Message)
         Directory.CreateDirectory(Carpeta)
-        Assert.Throws(Of ArgumentException)(Sub() func.EscribeBytesEnArchivo(Path.Combine(Carpeta, "nada.bin"), Nothing))
+        Dim escribir As ArgumentException = Assert.Throws(Of ArgumentException)(Sub() func.EscribeBytesEnArchivo(Path.Combine(Carpeta, "nada.bin"), Nothing))
+        Assert.StartsWith("Object reference not set", escribir.Message)
         File.WriteAllBytes(falta, New Byte() {})
         Assert.Empty(func.LeeArchivoEnBytes(falta))
     End Sub
