@@ -25,10 +25,11 @@ Public Module StandIn
     Public Listener As HttpListener
 
     Sub Main()
+        Dim prefijo As String = ConfigurationManager.AppSettings("Prefix")
         Listener = New HttpListener
-        Listener.Prefixes.Add(ConfigurationManager.AppSettings("Prefix"))
+        Listener.Prefixes.Add(prefijo)
         Listener.Start()
-        Console.WriteLine("Stand-in stamping service listening on " & ConfigurationManager.AppSettings("Prefix"))
+        Console.WriteLine("Stand-in stamping service listening on " & prefijo)
         Do While Listener.IsListening
             Dim ctx As HttpListenerContext
             Try
@@ -101,6 +102,7 @@ Public Module StandIn
             Using w As XmlWriter = XmlWriter.Create(xml, New XmlWriterSettings With {.Encoding = New UTF8Encoding(False)})
                 cfdi.Save(w)
             End Using
+            Dim xmlBytes As Byte() = xml.ToArray()
 
             Dim total As String = Atributo(comprobante, "Total")
             Dim gif As New MemoryStream
@@ -111,8 +113,8 @@ Public Module StandIn
             End Using
 
             Dim campos As New List(Of KeyValuePair(Of String, String))
-            campos.Add(Par(If(pdf, "StringXML", "ReturnStringXML"), Encoding.UTF8.GetString(xml.ToArray())))
-            campos.Add(Par(If(pdf, "ByteXML", "ReturnFileXML"), Convert.ToBase64String(xml.ToArray())))
+            campos.Add(Par(If(pdf, "StringXML", "ReturnStringXML"), Encoding.UTF8.GetString(xmlBytes)))
+            campos.Add(Par(If(pdf, "ByteXML", "ReturnFileXML"), Convert.ToBase64String(xmlBytes)))
             campos.Add(Par(If(pdf, "ByteQRCode", "ReturnFileQRCode"), Convert.ToBase64String(gif.ToArray())))
             If pdf Then
                 Dim lineas As New List(Of String)

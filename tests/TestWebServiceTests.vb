@@ -37,8 +37,9 @@ Public Class TestWebServiceTests
     Private Sub AssertTimbrado(salida As String)
         Dim uuid As String = Regex.Match(salida, "UUID: \s*(\S+)").Groups(1).Value
         Assert.Matches("^[0-9A-F]{8}-[0-9A-F]{4}-[0-9A-F]{4}-[0-9A-F]{4}-[0-9A-F]{12}$", uuid)
-        Assert.Contains("TimbreFiscalDigital", File.ReadAllText(Path.Combine(Carpeta, "Salida_ws.XML")))
-        Assert.Contains("UUID=""" & uuid & """", File.ReadAllText(Path.Combine(Carpeta, "Salida_ws.XML")))
+        Dim timbrado As String = File.ReadAllText(Path.Combine(Carpeta, "Salida_ws.XML"))
+        Assert.Contains("TimbreFiscalDigital", timbrado)
+        Assert.Contains("UUID=""" & uuid & """", timbrado)
         Assert.Equal("GIF8", Text.Encoding.ASCII.GetString(File.ReadAllBytes(Path.Combine(Carpeta, "Salida_ws.GIF")), 0, 4))
     End Sub
 
