@@ -54,6 +54,20 @@ Public Class TestWebServiceTests
     End Sub
 
     <Fact>
+    Public Sub Menu_LeavesOnX()
+        ' script gives the exe the terminal that Mono's ReadKey needs; a redirected stdin gives no keys.
+        Dim inicio As New ProcessStartInfo("script", "-qec ""mono testWebService.exe"" /dev/null") With {
+            .WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory, .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        Using proceso As Process = Process.Start(inicio)
+            proceso.StandardInput.Write("x")
+            proceso.StandardInput.Flush()
+            Dim salio As Boolean = proceso.WaitForExit(20000)
+            If Not salio Then proceso.Kill()
+            Assert.True(salio)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub MalformedInvoice_PrintsErrorAndTheFaultMessage()
         Dim salida As String = Ejecutar(AddressOf modTest.TorralioGenYaSelladoTest, "<cfdi:Comprobante")
         Assert.Contains("-- ERROR --", salida)

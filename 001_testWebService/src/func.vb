@@ -33,13 +33,13 @@ Class func
 
     Public Shared Sub EscribeBytesEnArchivo(ByVal NombreArch As String, ByVal FileContent() As Byte)
         Try
-            Dim outputStream As Stream
-            ' FileMode.Create truncates an existing file.
-            outputStream = New FileStream(NombreArch, FileMode.Create)
-            ' A Nothing array fails here and is rethrown as ArgumentException.
-            outputStream.Write(FileContent, 0, FileContent.Length)
-            outputStream.Flush()
-            outputStream.Close()
+            ' FileMode.Create truncates an existing file; Using closes it even when Write fails.
+            Using outputStream As Stream = New FileStream(NombreArch, FileMode.Create)
+                ' A Nothing array fails here and is rethrown as ArgumentException.
+                outputStream.Write(FileContent, 0, FileContent.Length)
+                outputStream.Flush()
+                outputStream.Close()
+            End Using
         Catch ex As Exception
             Throw New ArgumentException(ex.Message)
         End Try
@@ -56,6 +56,7 @@ Class func
             sr = New StreamReader(inputStream, System.Text.Encoding.UTF8)
 
             strContent = sr.ReadToEnd()
+            sr.Close()
         Catch ex As Exception
             Throw New ArgumentException(ex.Message)
         End Try

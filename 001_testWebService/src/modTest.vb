@@ -11,9 +11,9 @@ Module modTest
     Sub Main()
         ' The trailing backslash lets file names be appended directly.
         Path = My.Application.Info.DirectoryPath + "\"
-        ' Strips the build folders so input and output files sit in the project folder, e.g.
-        ' "C:\proj\bin\Debug\" becomes "C:\proj\".
-        Path = Path.Replace("bin\", "").Replace("Debug\", "")
+        ' Strips a trailing "bin\Debug\" or "bin\Release\" so input and output files sit in the
+        ' project folder, e.g. "C:\proj\bin\Debug\" becomes "C:\proj\".
+        Path = Text.RegularExpressions.Regex.Replace(Path, "\\bin\\(Debug|Release)\\$", "\")
 
         ' Staying ten below the largest size keeps the call within the limits the console accepts.
         Console.SetWindowSize(Console.LargestWindowWidth - 10, Console.LargestWindowHeight - 10)
