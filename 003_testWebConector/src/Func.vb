@@ -37,11 +37,12 @@ Class func
 
         Try
 
-            Dim streamWriter As Stream
-            streamWriter = New FileStream(NombreArch, FileMode.Create)
-            streamWriter.Write(FileContent, 0, FileContent.Length)
-            streamWriter.Flush()
-            streamWriter.Close()
+            ' Using closes the file even when Write fails.
+            Using streamWriter As Stream = New FileStream(NombreArch, FileMode.Create)
+                streamWriter.Write(FileContent, 0, FileContent.Length)
+                streamWriter.Flush()
+                streamWriter.Close()
+            End Using
 
         Catch exp As Exception
             Throw New ArgumentException(exp.Message)
@@ -60,10 +61,12 @@ Class func
 
         ' The folio is the number on the first line between the first "|" and the next "_", e.g.
         ' "F01|007_A" gives 8.
-        Folio = Short.Parse(sContenido.Split(vbCrLf)(0).Split("|")(1).Split("_")(0)) + 1
-        ' Overwrites characters 5 to 7 in place so the file keeps its length. This assumes the
-        ' folio parsed above sits exactly there, e.g. "007" becomes "008".
-        Mid(sContenido, 5, 3) = Folio.ToString.PadLeft(3, "0")
+        Dim sFolio As String = sContenido.Split(vbCrLf)(0).Split("|")(1).Split("_")(0)
+        Folio = Short.Parse(sFolio) + 1
+        ' Puts the new folio in place of the old one, padded to its width, so the file keeps its
+        ' length unless the folio grows, e.g. "007" becomes "008" and "999" becomes "1000".
+        Dim iInicio As Integer = sContenido.IndexOf("|") + 1
+        sContenido = sContenido.Remove(iInicio, sFolio.Length).Insert(iInicio, Folio.ToString.PadLeft(sFolio.Length, "0"))
 
         Dim sSalida As New System.IO.StreamWriter(NombreArchivo, False, [Default])
         sSalida.Write(sContenido)

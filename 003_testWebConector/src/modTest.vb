@@ -12,10 +12,9 @@ Module modTest
         Dim miRFC As String = "AAA010101AAA"
         Dim miPass As String = "<PASSWORD>"
         Dim miArchSal As String = "Salida_PDF"
-        ' Removes "bin\" and "Debug\" so input and output files sit in the project folder, e.g.
-        ' "C:\p\bin\Debug\" becomes "C:\p\". Every occurrence in the path is removed, not only the
-        ' trailing one.
-        Dim miDirSal As String = (My.Application.Info.DirectoryPath & "\").Replace("bin\", "").Replace("Debug\", "")
+        ' Removes a trailing "bin\Debug\" or "bin\Release\" so input and output files sit in the
+        ' project folder, e.g. "C:\p\bin\Debug\" becomes "C:\p\".
+        Dim miDirSal As String = Text.RegularExpressions.Regex.Replace(My.Application.Info.DirectoryPath & "\", "\\bin\\(Debug|Release)\\$", "\")
 
         Dim ByteXMLEntrada As Byte() = func.LeeArchivoEnBytes(miDirSal & "Entrada_PDF.xml")
         Dim Interfactura As Boolean = True
@@ -52,8 +51,9 @@ Module modTest
 
         Catch ex As Exception
             ' The service's error text is split on "|". Field 1 is the code and field 2 the
-            ' description. Text before the first "|" is dropped.
-            If ex.Message.Contains("|") Then
+            ' description. Text before the first "|" is dropped; a text with fewer than two "|" is
+            ' shown whole.
+            If ex.Message.Split("|").Length > 2 Then
                 func.EscribeEnPantalla("-- ERROR CODIGO-- ", ex.Message.Split("|")(1))
                 func.EscribeEnPantalla("-- ERROR DESCRIPCION-- ", ex.Message.Split("|")(2))
             Else
