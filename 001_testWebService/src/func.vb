@@ -11,10 +11,8 @@ Class func
         Try
             Dim inputStream As Stream
             Dim lngLen As Integer
-            Dim sr As StreamReader
 
             inputStream = New FileStream(NombreArchivo, FileMode.Open, FileAccess.Read, FileShare.Read)
-            sr = New StreamReader(inputStream, System.Text.Encoding.Default)
             ' Files of 2 GB or more overflow here and are rethrown as ArgumentException.
             lngLen = CInt(inputStream.Length)
             ReDim FileContent(lngLen - 1)

@@ -14,7 +14,6 @@ Class func
 
             Dim streamdata As Stream
             streamdata = New FileStream(NombreArchivo, FileMode.Open, FileAccess.Read, FileShare.Read)
-            Dim srstreamdata As New StreamReader(streamdata, [Default])
             iLargoArch = streamdata.Length
             ReDim ByteFileContent(iLargoArch - 1)
 
